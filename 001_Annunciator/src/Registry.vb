@@ -9,7 +9,7 @@ Module Registry
         Dim strRegistryKeyPathCounter As RegistryKey
 
 
-        strRegistryKeyPathCounter = My.Computer.Registry.CurrentUser.OpenSubKey(strRegistryKeyPath & "\Install\", True)
+        strRegistryKeyPathCounter = My.Computer.Registry.CurrentUser.CreateSubKey(strRegistryKeyPath & "\Install\")
         ' A counter of 0 marks the first run: install path, date and time are recorded and the
         ' counter is set to 1. The counter is stored as a string and converted on read.
         If My.Computer.Registry.CurrentUser.OpenSubKey(strRegistryKeyPath & "\Install\", True).GetValue("Login Counter") = 0 Then

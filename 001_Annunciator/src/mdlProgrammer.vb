@@ -58,7 +58,7 @@ Module mdlProgrammer
 
 
         If Not frmMain.ConectToDevice Then
-            frmConnectionMessage.Show()
+            frmMessage5.Show()
         End If
     End Sub
 End Module

@@ -43,9 +43,17 @@ Module mdlWaveFunction
         Dim i As Integer
         bWaveFileData = IO.File.ReadAllBytes(StrFilePath)
 
-        ReDim bWaveNewData(43)
+        ' PCM, mono, 11025 Hz, 8 bits; the RIFF and data sizes are set from the samples below.
+        Dim bHeader() As Byte = {82, 73, 70, 70, 0, 0, 0, 0, 87, 65, 86, 69, 102, 109, 116, 32, 16, 0, 0, 0, 1, 0, 1, 0, &H11, &H2B, 0, 0, &H11, &H2B, 0, 0, 1, 0, 8, 0, 100, 97, 116, 97}
+        ReDim bWaveNewData(43 + bWaveFileData.Length)
         For i = 0 To 43 - 4
+            bWaveNewData(i) = bHeader(i)
         Next
+        For i = 0 To 3
+            bWaveNewData(4 + i) = ((36 + bWaveFileData.Length) >> (8 * i)) And &HFF
+            bWaveNewData(40 + i) = (bWaveFileData.Length >> (8 * i)) And &HFF
+        Next
+        bWaveFileData.CopyTo(bWaveNewData, 44)
 
 
         IO.File.WriteAllBytes(StrFilePath, bWaveNewData)
@@ -163,6 +171,8 @@ Module mdlWaveFunction
         Dim bSamplesData() As Byte
         If bImageFileData.Length Mod 2 <> 0 Then
             lLength = bImageFileData.Length - 1
+        Else
+            lLength = bImageFileData.Length - 2
         End If
 
         ReDim bSamplesData((lLength - 20) / 2)
