@@ -12,7 +12,7 @@ Module Program
 
     Public Function OpenForm(Of T As Form)() As T
         Application.DoEvents()
-        Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
+        Return Application.OpenForms.OfType(Of T)().LastOrDefault(Function(frm) Not frm.IsDisposed)
     End Function
 
     ''' <summary>

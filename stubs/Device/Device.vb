@@ -12,9 +12,16 @@ Module Device
         If Not IO.File.Exists(strFlashPath) Then IO.File.WriteAllBytes(strFlashPath, Enumerable.Repeat(CByte(&HFF), 528).ToArray())
         Dim port As New IO.Ports.SerialPort(args(0))
         port.Open()
+        ' A finite timeout: the line's preload answers an endless poll on an empty line at once.
+        port.ReadTimeout = 500
         Do
-            port.ReadTimeout = IO.Ports.SerialPort.InfiniteTimeout
-            Select Case port.ReadByte()
+            Dim iCommand As Integer
+            Try
+                iCommand = port.ReadByte()
+            Catch ex As TimeoutException
+                Continue Do
+            End Try
+            Select Case iCommand
                 Case &H15
                     Dim bytFlash() As Byte = IO.File.ReadAllBytes(strFlashPath)
                     port.Write(bytFlash, 0, bytFlash.Length)
@@ -25,7 +32,6 @@ Module Device
                     Next
                     Dim bytPages As New List(Of Byte)
                     Dim bytBuffer(4095) As Byte
-                    port.ReadTimeout = 500
                     Try
                         Do
                             bytPages.AddRange(bytBuffer.Take(port.Read(bytBuffer, 0, bytBuffer.Length)))
