@@ -8,7 +8,9 @@ Public Class DeviceJobTests
         Dim strDevice As String = TempPath("device-tty")
         Dim strPort As String = TempPath("port-tty")
         Dim strFlash As String = TempPath("flash.bin")
-        IO.File.Delete(strFlash)
+        For Each strFile As String In {strDevice, strPort, strFlash}
+            IO.File.Delete(strFile)
+        Next
         Dim prcLine As Process = Process.Start("socat", "pty,raw,echo=0,link=" & strDevice & " pty,raw,echo=0,link=" & strPort)
         Dim prcDevice As Process = Nothing
         Dim f As frmMain = NewImage()
