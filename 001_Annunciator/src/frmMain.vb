@@ -169,14 +169,14 @@ Public Class frmMain
     End Sub
 
     Private Sub btnAddFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFile.Click
-        If bytCurrentBinData Is Nothing Then Exit Sub
+        If bytCurrentBinData Is Nothing Or tabMain.SelectedTab Is tabShakhes Then Exit Sub
         If tabMain.SelectedTab Is tabVoice And lstSounds.SelectedItems.Count = 0 Then Exit Sub
         If dlgAddFile.ShowDialog() = DialogResult.OK Then AddFile(dlgAddFile.FileName)
     End Sub
 
     ''' <summary>
-    ''' On the voices tab the file replaces the selected voice; elsewhere it is added as a new music
-    ''' clip at the end of the image.
+    ''' On the voices tab the file replaces the selected voice; on the music tab it is added as a new
+    ''' music clip at the end of the image.
     ''' </summary>
     Public Sub AddFile(ByVal strFilePath As String)
         Dim bytFileData() As Byte = IO.File.ReadAllBytes(strFilePath)
