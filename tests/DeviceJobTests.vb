@@ -35,6 +35,8 @@ Public Class DeviceJobTests
             Assert.True(Pump(Function() OpenForm(Of frmReadFlashMemory)().Text = "اتمام خواندن حافظه دستگاه"))
             OpenForm(Of frmReadFlashMemory)().Close()
             Assert.Equal(bytWritten, f.bytCurrentBinData.Take(bytWritten.Length))
+            ' Every byte that the device sent, its last one too, and no more.
+            Assert.Equal(IO.File.ReadAllBytes(strFlash), f.bytCurrentBinData)
             Assert.Equal("00001229", f.lstSounds.Items(1).SubItems(5).Text)
         Finally
             f.Serial.Close()

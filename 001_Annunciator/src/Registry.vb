@@ -12,7 +12,7 @@ Module Registry
         strRegistryKeyPathCounter = My.Computer.Registry.CurrentUser.CreateSubKey(strRegistryKeyPath & "\Install\")
         ' A counter of 0 marks the first run: install path, date and time are recorded and the
         ' counter is set to 1. The counter is stored as a string and converted on read.
-        If My.Computer.Registry.CurrentUser.OpenSubKey(strRegistryKeyPath & "\Install\", True).GetValue("Login Counter") = 0 Then
+        If strRegistryKeyPathCounter.GetValue("Login Counter") = 0 Then
             strRegistryKeyPathCounter.SetValue("Path", My.Application.Info.DirectoryPath)
             strRegistryKeyPathCounter.SetValue("Date", (My.Computer.Clock.LocalTime.Date.Year & "/" & My.Computer.Clock.LocalTime.Date.Month & "/" & My.Computer.Clock.LocalTime.Date.Day))
             ' Hours and minutes are zero-padded, so 9:05 is stored as "09:05". The date parts
@@ -28,8 +28,11 @@ Module Registry
     End Sub
     Public Function ReadeRecentFileFromRegistry() As String
 
+        Dim strRegistryKeyPathCounter As RegistryKey
+        strRegistryKeyPathCounter = My.Computer.Registry.CurrentUser.OpenSubKey(strRegistryKeyPath, True)
         ' Returns Nothing when no recent file has been stored.
-        ReadeRecentFileFromRegistry = My.Computer.Registry.CurrentUser.OpenSubKey(strRegistryKeyPath, True).GetValue("Recent File")
+        ReadeRecentFileFromRegistry = strRegistryKeyPathCounter.GetValue("Recent File")
+        strRegistryKeyPathCounter.Close()
 
     End Function
     ''' <summary>

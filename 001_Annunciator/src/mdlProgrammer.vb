@@ -33,9 +33,9 @@ Module mdlProgrammer
 
     Sub WriteToBuffer()
         Dim ff As frmMain = frmMain
-        ReDim ff.bytBinFileData(frmMain.Serial.BytesToRead)
+        ReDim ff.bytBinFileData(frmMain.Serial.BytesToRead - 1)
 
-        frmMain.Serial.Read(ff.bytBinFileData, 0, frmMain.Serial.BytesToRead - 1)
+        frmMain.Serial.Read(ff.bytBinFileData, 0, ff.bytBinFileData.Length)
 
         ff.bChange = False
         WavePlayer.Stop()
