@@ -65,7 +65,7 @@ Public Class frmMessage2
                 Dim selectindex As Integer = .lstMusics.SelectedItems(0).Index
                 RightAddress = GetVoiceAddress(.bytCurrentBinData, iMusicIndexOffset + selectindex)
                 LeftAddress = GetVoiceAddress(.bytCurrentBinData, iMusicIndexOffset + selectindex + 1)
-                siphonlength = LeftAddress - RightAddress - 0
+                siphonlength = LeftAddress - RightAddress
                 'سایفون لنگروها را نسبت به فایل انتخاب شده حساب کنیم
                 For i = iMusicIndexOffset + selectindex + 1 To iMusicIndexOffset + .lstMusics.Items.Count
                     WriteAddressToBinData(.bytCurrentBinData, i - 1, GetPageFromAddress(GetVoiceAddress(.bytCurrentBinData, i) - siphonlength), GetByteFromAddress(GetVoiceAddress(.bytCurrentBinData, i) - siphonlength))

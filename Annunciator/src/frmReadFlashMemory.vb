@@ -59,7 +59,7 @@ Public Class frmReadFlashMemory
     End Sub
     Public Sub RefreshTime()
         iSh = (My.Computer.Clock.TickCount - lTick) / 1000
-        iSecond = Convert.ToInt32(Math.Round(iSh, 1))
+        iSecond = Math.Round(iSh, 1)
         ' 125 seconds shows as 02:05.
         lblTime.Text = Format((iSecond - (iSecond Mod 60)) / 60, "00") & ":" & Format((iSecond Mod 60), "00")
         lblTime.Refresh()

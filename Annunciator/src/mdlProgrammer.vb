@@ -4,8 +4,7 @@ Module mdlProgrammer
     ''' discarded, so later reads see only the device's replies.
     ''' </summary>
     Public Sub ReadyToTransmitData()
-        Dim f As frmMain = frmMain
-        With f.Serial
+        With frmMain.Serial
             .RtsEnable = False
             Threading.Thread.Sleep(200)
             .RtsEnable = True 'Reset Flash Memory Mode
@@ -15,44 +14,41 @@ Module mdlProgrammer
             Threading.Thread.Sleep(300)
             .ReadExisting()
         End With
-        f = Nothing
     End Sub
 
     Public Function GetFlashType(ByVal bRes As Byte) As String
         ' 0xFF would match every mask below, so it and 0 are ruled out first.
         If bRes = &HFF Or bRes = 0 Then
-            Return "Unkown (" & CStr(bRes) & ")"
+            Return "Unkown (" & bRes & ")"
         End If
         ' A byte can match more than one mask (0x3C matches all three). The first match wins, so
         ' keep this order.
         If (bRes And &H34) = &H34 Then Return "AT45DB321D"
         If (bRes And &H2C) = &H2C Then Return "AT45DB161D"
         If (bRes And &H1C) = &H1C Then Return "AT45DB041D"
-        Return "Unkown (" & CStr(bRes) & ")"
+        Return "Unkown (" & bRes & ")"
     End Function
 
     Sub WriteToBuffer()
-        Dim ff As frmMain = frmMain
-        ReDim ff.bytBinFileData(frmMain.Serial.BytesToRead - 1)
+        ReDim frmMain.bytBinFileData(frmMain.Serial.BytesToRead - 1)
 
-        frmMain.Serial.Read(ff.bytBinFileData, 0, ff.bytBinFileData.Length)
+        frmMain.Serial.Read(frmMain.bytBinFileData, 0, frmMain.bytBinFileData.Length)
 
-        ff.bChange = False
+        frmMain.bChange = False
         WavePlayer.Stop()
         iMaxPageAddress = 0
 
-        If IsBinFileValid(ff.bytBinFileData) Then
-            ff.strCurrentFilePath = ""
+        If IsBinFileValid(frmMain.bytBinFileData) Then
+            frmMain.strCurrentFilePath = ""
 
             OpenAndFillAll()
 
         Else
-            ff.mnuWriteToMemory.Enabled = False
-            ff.mnuWriteSettingToFlash.Enabled = False
+            frmMain.mnuWriteToMemory.Enabled = False
+            frmMain.mnuWriteSettingToFlash.Enabled = False
             frmMessage6.Show()
 
         End If
-        ff = Nothing
     End Sub
     Public Sub Connect()
 

@@ -283,7 +283,7 @@ Module mdlWaveFunction
         Dim lcnt As Long
         Dim lcnt1 As Long
 
-        iSize = lEndAddress - lStartAddress - 0
+        iSize = lEndAddress - lStartAddress
 
         Dim bNewBinData(bytBinData.Length - iSize) As Byte
 
@@ -292,7 +292,7 @@ Module mdlWaveFunction
         Next
 
         For lcnt1 = lEndAddress To bytBinData.Length - 1
-            bNewBinData(lStartAddress + 0 + (lcnt1 - lEndAddress)) = bytBinData(lcnt1)
+            bNewBinData(lStartAddress + (lcnt1 - lEndAddress)) = bytBinData(lcnt1)
         Next
 
         Return bNewBinData
@@ -337,10 +337,8 @@ Module mdlWaveFunction
     End Sub
 
     Public Function GetVoiceAddress(ByVal bytBinData() As Byte, ByVal iIndex As Integer) As Integer
-        GetVoiceAddress = 0
         Dim Page As Integer = 0
         Dim Address As Integer = 0
-        Page = 0
         Page = bytBinData(149 + iIndex * 4) * 256 + bytBinData(150 + iIndex * 4)
         Address = bytBinData(151 + iIndex * 4) * 256 + bytBinData(152 + iIndex * 4)
         ' Example: page 3, byte 100 gives 3 * 528 + 100 = 1684.
@@ -349,13 +347,11 @@ Module mdlWaveFunction
     End Function
 
     Public Function GetPageFromAddress(ByVal iAddress As Long) As Integer
-        GetPageFromAddress = 0
         ' Inverse of GetVoiceAddress: 1684 gives page 3, and GetByteFromAddress gives 100.
         GetPageFromAddress = (iAddress - (iAddress Mod 528)) / 528
     End Function
 
     Public Function GetByteFromAddress(ByVal iAddress As Long) As Integer
-        GetByteFromAddress = 0
         GetByteFromAddress = iAddress Mod 528
     End Function
 

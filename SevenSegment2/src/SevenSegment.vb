@@ -141,8 +141,8 @@ Public Class SevenSegment
             For y As Integer = 0 To bmpSegmentA1_ON.Height - 1
                 Dim c As Color = bmpSegmentA1_ON.GetPixel(x, y)
                 ' Only RGB is compared. Alpha is ignored.
-                If ((c.R = 227) And (bmpSegmentA1_ON.GetPixel(x, y).G = 30) And (bmpSegmentA1_ON.GetPixel(x, y).B = 36)) Then
-                    bmpSegment.SetPixel(A1_X + x, A1_Y + y, bmpSegmentA1_ON.GetPixel(x, y))
+                If ((c.R = 227) And (c.G = 30) And (c.B = 36)) Then
+                    bmpSegment.SetPixel(A1_X + x, A1_Y + y, c)
                 End If
             Next
         Next
@@ -157,8 +157,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentA1_OFF.Width - 1
             For y As Integer = 0 To bmpSegmentA1_OFF.Height - 1
                 Dim c As Color = bmpSegmentA1_OFF.GetPixel(x, y)
-                If ((c.R = 137) And (bmpSegmentA1_OFF.GetPixel(x, y).G = 137) And (bmpSegmentA1_OFF.GetPixel(x, y).B = 137)) Then
-                    bmpSegment.SetPixel(A1_X + x, A1_Y + y, bmpSegmentA1_OFF.GetPixel(x, y))
+                If ((c.R = 137) And (c.G = 137) And (c.B = 137)) Then
+                    bmpSegment.SetPixel(A1_X + x, A1_Y + y, c)
                 End If
             Next
         Next
@@ -168,8 +168,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentB1_ON.Width - 1
             For y As Integer = 0 To bmpSegmentB1_ON.Height - 1
                 Dim c As Color = bmpSegmentB1_ON.GetPixel(x, y)
-                If ((c.R = 227) And (bmpSegmentB1_ON.GetPixel(x, y).G = 30) And (bmpSegmentB1_ON.GetPixel(x, y).B = 36)) Then
-                    bmpSegment.SetPixel(B1_X + x, B1_Y + y, bmpSegmentB1_ON.GetPixel(x, y))
+                If ((c.R = 227) And (c.G = 30) And (c.B = 36)) Then
+                    bmpSegment.SetPixel(B1_X + x, B1_Y + y, c)
                 End If
             Next
         Next
@@ -179,8 +179,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentB1_OFF.Width - 1
             For y As Integer = 0 To bmpSegmentB1_OFF.Height - 1
                 Dim c As Color = bmpSegmentB1_OFF.GetPixel(x, y)
-                If ((c.R = 137) And (bmpSegmentB1_OFF.GetPixel(x, y).G = 137) And (bmpSegmentB1_OFF.GetPixel(x, y).B = 137)) Then
-                    bmpSegment.SetPixel(B1_X + x, B1_Y + y, bmpSegmentB1_OFF.GetPixel(x, y))
+                If ((c.R = 137) And (c.G = 137) And (c.B = 137)) Then
+                    bmpSegment.SetPixel(B1_X + x, B1_Y + y, c)
                 End If
             Next
         Next
@@ -190,8 +190,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentC1_ON.Width - 1
             For y As Integer = 0 To bmpSegmentC1_ON.Height - 1
                 Dim c As Color = bmpSegmentC1_ON.GetPixel(x, y)
-                If ((c.R = 227) And (bmpSegmentC1_ON.GetPixel(x, y).G = 30) And (bmpSegmentC1_ON.GetPixel(x, y).B = 36)) Then
-                    bmpSegment.SetPixel(C1_X + x, C1_Y + y, bmpSegmentC1_ON.GetPixel(x, y))
+                If ((c.R = 227) And (c.G = 30) And (c.B = 36)) Then
+                    bmpSegment.SetPixel(C1_X + x, C1_Y + y, c)
                 End If
             Next
         Next
@@ -201,8 +201,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentC1_OFF.Width - 1
             For y As Integer = 0 To bmpSegmentC1_ON.Height - 1
                 Dim c As Color = bmpSegmentC1_OFF.GetPixel(x, y)
-                If ((c.R = 137) And (bmpSegmentC1_OFF.GetPixel(x, y).G = 137) And (bmpSegmentC1_OFF.GetPixel(x, y).B = 137)) Then
-                    bmpSegment.SetPixel(C1_X + x, C1_Y + y, bmpSegmentC1_OFF.GetPixel(x, y))
+                If ((c.R = 137) And (c.G = 137) And (c.B = 137)) Then
+                    bmpSegment.SetPixel(C1_X + x, C1_Y + y, c)
                 End If
             Next
         Next
@@ -212,8 +212,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentD1_ON.Width - 1
             For y As Integer = 0 To bmpSegmentD1_ON.Height - 1
                 Dim c As Color = bmpSegmentD1_ON.GetPixel(x, y)
-                If ((c.R = 227) And (bmpSegmentD1_ON.GetPixel(x, y).G = 30) And (bmpSegmentD1_ON.GetPixel(x, y).B = 36)) Then
-                    bmpSegment.SetPixel(D1_X + x, D1_Y + y, bmpSegmentD1_ON.GetPixel(x, y))
+                If ((c.R = 227) And (c.G = 30) And (c.B = 36)) Then
+                    bmpSegment.SetPixel(D1_X + x, D1_Y + y, c)
                 End If
             Next
         Next
@@ -223,8 +223,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentD1_OFF.Width - 1
             For y As Integer = 0 To bmpSegmentD1_ON.Height - 1
                 Dim c As Color = bmpSegmentD1_OFF.GetPixel(x, y)
-                If ((c.R = 137) And (bmpSegmentD1_OFF.GetPixel(x, y).G = 137) And (bmpSegmentD1_OFF.GetPixel(x, y).B = 137)) Then
-                    bmpSegment.SetPixel(D1_X + x, D1_Y + y, bmpSegmentD1_OFF.GetPixel(x, y))
+                If ((c.R = 137) And (c.G = 137) And (c.B = 137)) Then
+                    bmpSegment.SetPixel(D1_X + x, D1_Y + y, c)
                 End If
             Next
         Next
@@ -234,8 +234,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentE1_ON.Width - 1
             For y As Integer = 0 To bmpSegmentE1_ON.Height - 1
                 Dim c As Color = bmpSegmentE1_ON.GetPixel(x, y)
-                If ((c.R = 227) And (bmpSegmentE1_ON.GetPixel(x, y).G = 30) And (bmpSegmentE1_ON.GetPixel(x, y).B = 36)) Then
-                    bmpSegment.SetPixel(E1_X + x, E1_Y + y, bmpSegmentE1_ON.GetPixel(x, y))
+                If ((c.R = 227) And (c.G = 30) And (c.B = 36)) Then
+                    bmpSegment.SetPixel(E1_X + x, E1_Y + y, c)
                 End If
             Next
         Next
@@ -245,8 +245,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentE1_OFF.Width - 1
             For y As Integer = 0 To bmpSegmentE1_ON.Height - 1
                 Dim c As Color = bmpSegmentE1_OFF.GetPixel(x, y)
-                If ((c.R = 137) And (bmpSegmentE1_OFF.GetPixel(x, y).G = 137) And (bmpSegmentE1_OFF.GetPixel(x, y).B = 137)) Then
-                    bmpSegment.SetPixel(E1_X + x, E1_Y + y, bmpSegmentE1_OFF.GetPixel(x, y))
+                If ((c.R = 137) And (c.G = 137) And (c.B = 137)) Then
+                    bmpSegment.SetPixel(E1_X + x, E1_Y + y, c)
                 End If
             Next
         Next
@@ -256,8 +256,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentF1_ON.Width - 1
             For y As Integer = 0 To bmpSegmentF1_ON.Height - 1
                 Dim c As Color = bmpSegmentF1_ON.GetPixel(x, y)
-                If ((c.R = 227) And (bmpSegmentF1_ON.GetPixel(x, y).G = 30) And (bmpSegmentF1_ON.GetPixel(x, y).B = 36)) Then
-                    bmpSegment.SetPixel(F1_X + x, F1_Y + y, bmpSegmentF1_ON.GetPixel(x, y))
+                If ((c.R = 227) And (c.G = 30) And (c.B = 36)) Then
+                    bmpSegment.SetPixel(F1_X + x, F1_Y + y, c)
                 End If
             Next
         Next
@@ -267,8 +267,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentF1_OFF.Width - 1
             For y As Integer = 0 To bmpSegmentF1_OFF.Height - 1
                 Dim c As Color = bmpSegmentF1_OFF.GetPixel(x, y)
-                If ((c.R = 137) And (bmpSegmentF1_OFF.GetPixel(x, y).G = 137) And (bmpSegmentF1_OFF.GetPixel(x, y).B = 137)) Then
-                    bmpSegment.SetPixel(F1_X + x, F1_Y + y, bmpSegmentF1_OFF.GetPixel(x, y))
+                If ((c.R = 137) And (c.G = 137) And (c.B = 137)) Then
+                    bmpSegment.SetPixel(F1_X + x, F1_Y + y, c)
                 End If
             Next
         Next
@@ -278,8 +278,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentG1_ON.Width - 1
             For y As Integer = 0 To bmpSegmentG1_ON.Height - 1
                 Dim c As Color = bmpSegmentG1_ON.GetPixel(x, y)
-                If ((c.R = 227) And (bmpSegmentG1_ON.GetPixel(x, y).G = 30) And (bmpSegmentG1_ON.GetPixel(x, y).B = 36)) Then
-                    bmpSegment.SetPixel(G1_X + x, G1_Y + y, bmpSegmentG1_ON.GetPixel(x, y))
+                If ((c.R = 227) And (c.G = 30) And (c.B = 36)) Then
+                    bmpSegment.SetPixel(G1_X + x, G1_Y + y, c)
                 End If
             Next
         Next
@@ -289,8 +289,8 @@ Public Class SevenSegment
         For x As Integer = 0 To bmpSegmentG1_OFF.Width - 1
             For y As Integer = 0 To bmpSegmentG1_ON.Height - 1
                 Dim c As Color = bmpSegmentG1_OFF.GetPixel(x, y)
-                If ((c.R = 137) And (bmpSegmentG1_OFF.GetPixel(x, y).G = 137) And (bmpSegmentG1_OFF.GetPixel(x, y).B = 137)) Then
-                    bmpSegment.SetPixel(G1_X + x, G1_Y + y, bmpSegmentG1_OFF.GetPixel(x, y))
+                If ((c.R = 137) And (c.G = 137) And (c.B = 137)) Then
+                    bmpSegment.SetPixel(G1_X + x, G1_Y + y, c)
                 End If
             Next
         Next
@@ -416,7 +416,7 @@ Public Class SevenSegment
         If bSegment_F1 Then b += 32
         If bSegment_G1 Then b += 64
 
-        Return CInt(b)
+        Return b
     End Function
 
 
