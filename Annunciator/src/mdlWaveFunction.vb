@@ -11,8 +11,7 @@ Module mdlWaveFunction
     Public strNewBinFile As String = My.Computer.FileSystem.CurrentDirectory & "\Empty.bin"
     Public iLastIndex As Integer = 0
     ''' <summary>
-    ''' Table entries 0 to 42 are voice clips and entries from 43 on are music. FillMusicList's
-    ''' lOffset of 172 is 43 * 4 and must change with this value.
+    ''' Table entries 0 to 42 are voice clips and entries from 43 on are music.
     ''' </summary>
     Public iMusicIndexOffset As Integer = 43
     Public stConnectPicturePath As String = My.Computer.FileSystem.CurrentDirectory & "\Connect.png"
@@ -46,7 +45,7 @@ Module mdlWaveFunction
         ' PCM, mono, 11025 Hz, 8 bits; the RIFF and data sizes are set from the samples below.
         Dim bHeader() As Byte = {82, 73, 70, 70, 0, 0, 0, 0, 87, 65, 86, 69, 102, 109, 116, 32, 16, 0, 0, 0, 1, 0, 1, 0, &H11, &H2B, 0, 0, &H11, &H2B, 0, 0, 1, 0, 8, 0, 100, 97, 116, 97}
         ReDim bWaveNewData(43 + bWaveFileData.Length)
-        For i = 0 To 43 - 4
+        For i = 0 To bHeader.Length - 1
             bWaveNewData(i) = bHeader(i)
         Next
         For i = 0 To 3
@@ -375,7 +374,7 @@ Module mdlWaveFunction
             Dim ibyte As Integer
             Dim lcnt As Integer
             Dim lOffset As Integer
-            lOffset = 172
+            lOffset = iMusicIndexOffset * 4
             For lcnt = 0 To .lstMusics.Items.Count - 1
                 ipage = .bytCurrentBinData(149 + lOffset + lcnt * 4) * 256 + .bytCurrentBinData(150 + lOffset + lcnt * 4)
                 ibyte = .bytCurrentBinData(151 + lOffset + lcnt * 4) * 256 + .bytCurrentBinData(152 + lOffset + lcnt * 4)
