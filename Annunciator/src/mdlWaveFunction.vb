@@ -84,17 +84,17 @@ Module mdlWaveFunction
     ''' </summary>
     Public Function IsItAdmissibleWaveFile(ByVal bWaveFileData() As Byte) As Boolean
         Dim iMonoOrStero, iSampleRate, iSizeOfVoice, iBytesPerSample As Integer
-        Dim lSizeOfWave, lPCMConstant, lTmp As Long
-        Dim Tmp8bits() As Byte
-        Dim Tmp16bits() As Byte
-        Dim Tmp24bits() As Byte
+        Dim lSizeOfWave, lFmtChunkSize, lTmp As Long
+        Dim bSamplesData16() As Byte
+        Dim bSamplesData18() As Byte
+        Dim bSamplesData40() As Byte
 
         iSizeOfVoice = 0
         lTmp = 0
         IsItAdmissibleWaveFile = True
         '$RIFF00000000WAVEfmt                 data00000000
         lSizeOfWave = bWaveFileData(7) * 256 * 256 * 256 + bWaveFileData(6) * 256 * 256 + bWaveFileData(5) * 256 + bWaveFileData(4)
-        lPCMConstant = bWaveFileData(19) * 256 * 256 * 256 + bWaveFileData(18) * 256 * 256 + bWaveFileData(17) * 256 + bWaveFileData(16)
+        lFmtChunkSize = bWaveFileData(19) * 256 * 256 * 256 + bWaveFileData(18) * 256 * 256 + bWaveFileData(17) * 256 + bWaveFileData(16)
 
         'RIFF
         If Chr(bWaveFileData(0)) <> "R" Or Chr(bWaveFileData(1)) <> "I" Or Chr(bWaveFileData(2)) <> "F" Or Chr(bWaveFileData(3)) <> "F" Then
@@ -123,7 +123,7 @@ Module mdlWaveFunction
         ' The fmt chunk size read at offset 16 decides where "data" is looked for: 36 for 16, 50
         ' for 18 and 72 for 40. For 18 and 40 this leaves 12 bytes between the end of fmt and
         ' data.
-        Select Case lPCMConstant
+        Select Case lFmtChunkSize
 
             Case Is = 16
                 'data
@@ -131,10 +131,10 @@ Module mdlWaveFunction
                     Return False
                 End If
                 iSizeOfVoice = (bWaveFileData(43) * 256 * 256 * 256 + bWaveFileData(42) * 256 * 256 + bWaveFileData(41) * 256 + bWaveFileData(40)) / iBytesPerSample / iMonoOrStero
-                ReDim Tmp8bits(iSizeOfVoice)
+                ReDim bSamplesData16(iSizeOfVoice)
                 For lTmp = 0 To iSizeOfVoice - 1
                     ' Copies iSizeOfVoice bytes starting right after the 8-byte data chunk header.
-                    Tmp8bits(lTmp) = bWaveFileData(44 + lTmp)
+                    bSamplesData16(lTmp) = bWaveFileData(44 + lTmp)
                 Next
 
             Case Is = 18
@@ -143,9 +143,9 @@ Module mdlWaveFunction
                     Return False
                 End If
                 iSizeOfVoice = (bWaveFileData(57) * 256 * 256 * 256 + bWaveFileData(56) * 256 * 256 + bWaveFileData(55) * 256 + bWaveFileData(54)) / iBytesPerSample / iMonoOrStero
-                ReDim Tmp16bits(iSizeOfVoice)
+                ReDim bSamplesData18(iSizeOfVoice)
                 For lTmp = 0 To iSizeOfVoice - 1
-                    Tmp16bits(lTmp) = bWaveFileData(58 + lTmp)
+                    bSamplesData18(lTmp) = bWaveFileData(58 + lTmp)
                 Next
 
             Case Is = 40
@@ -155,9 +155,9 @@ Module mdlWaveFunction
                 End If
 
                 iSizeOfVoice = (bWaveFileData(79) * 256 * 256 * 256 + bWaveFileData(78) * 256 * 256 + bWaveFileData(77) * 256 + bWaveFileData(76)) / iBytesPerSample / iMonoOrStero
-                ReDim Tmp24bits(iSizeOfVoice)
+                ReDim bSamplesData40(iSizeOfVoice)
                 For lTmp = 0 To iSizeOfVoice - 1
-                    Tmp24bits(lTmp) = bWaveFileData(80 + lTmp)
+                    bSamplesData40(lTmp) = bWaveFileData(80 + lTmp)
                 Next
 
         End Select
@@ -193,17 +193,17 @@ Module mdlWaveFunction
     Public Function GetSampledDataFromWaveFileData(ByVal bWaveFileData() As Byte) As Byte()
         Dim bValid As Boolean
         Dim iMonoOrStero, iSampleRate, iSizeOfVoice, iBytesPerSample As Integer
-        Dim lSizeOfWave, lPCMConstant, lTmp As Long
-        Dim Tmp8bits() As Byte
-        Dim Tmp16bits() As Byte
-        Dim Tmp24bits() As Byte
+        Dim lSizeOfWave, lFmtChunkSize, lTmp As Long
+        Dim bSamplesData16() As Byte
+        Dim bSamplesData18() As Byte
+        Dim bSamplesData40() As Byte
 
         iSizeOfVoice = 0
         lTmp = 0
         bValid = True
         '$RIFF00000000WAVEfmt                 data00000000
         lSizeOfWave = bWaveFileData(7) * 256 * 256 * 256 + bWaveFileData(6) * 256 * 256 + bWaveFileData(5) * 256 + bWaveFileData(4)
-        lPCMConstant = bWaveFileData(19) * 256 * 256 * 256 + bWaveFileData(18) * 256 * 256 + bWaveFileData(17) * 256 + bWaveFileData(16)
+        lFmtChunkSize = bWaveFileData(19) * 256 * 256 * 256 + bWaveFileData(18) * 256 * 256 + bWaveFileData(17) * 256 + bWaveFileData(16)
 
         iMonoOrStero = bWaveFileData(23) * 256 + bWaveFileData(22)
 
@@ -212,36 +212,36 @@ Module mdlWaveFunction
 
         iBytesPerSample = (bWaveFileData(31) * 256 * 256 * 256 + bWaveFileData(30) * 256 * 256 + bWaveFileData(29) * 256 + bWaveFileData(28)) / iSampleRate / iMonoOrStero
 
-        Select Case lPCMConstant
+        Select Case lFmtChunkSize
 
             Case Is = 16
                 iSizeOfVoice = (bWaveFileData(43) * 256 * 256 * 256 + bWaveFileData(42) * 256 * 256 + bWaveFileData(41) * 256 + bWaveFileData(40)) / iBytesPerSample / iMonoOrStero
                 ' ReDim(n) makes n + 1 bytes. The spare last byte is where ReplaceDataFromBin and
                 ' AddMusicDataToEndOfBin put &H80, so no sample is overwritten.
-                ReDim Tmp8bits(iSizeOfVoice)
+                ReDim bSamplesData16(iSizeOfVoice)
                 For lTmp = 0 To iSizeOfVoice - 1
-                    Tmp8bits(lTmp) = bWaveFileData(44 + lTmp)
+                    bSamplesData16(lTmp) = bWaveFileData(44 + lTmp)
                 Next
 
-                Return Tmp8bits
+                Return bSamplesData16
 
             Case Is = 18
                 iSizeOfVoice = (bWaveFileData(57) * 256 * 256 * 256 + bWaveFileData(56) * 256 * 256 + bWaveFileData(55) * 256 + bWaveFileData(54)) / iBytesPerSample / iMonoOrStero
-                ReDim Tmp16bits(iSizeOfVoice)
+                ReDim bSamplesData18(iSizeOfVoice)
                 For lTmp = 0 To iSizeOfVoice - 1
-                    Tmp16bits(lTmp) = bWaveFileData(58 + lTmp)
+                    bSamplesData18(lTmp) = bWaveFileData(58 + lTmp)
                 Next
 
-                Return Tmp16bits
+                Return bSamplesData18
 
             Case Is = 40
                 iSizeOfVoice = (bWaveFileData(79) * 256 * 256 * 256 + bWaveFileData(78) * 256 * 256 + bWaveFileData(77) * 256 + bWaveFileData(76)) / iBytesPerSample / iMonoOrStero
-                ReDim Tmp24bits(iSizeOfVoice)
+                ReDim bSamplesData40(iSizeOfVoice)
                 For lTmp = 0 To iSizeOfVoice - 1
-                    Tmp24bits(lTmp) = bWaveFileData(80 + lTmp)
+                    bSamplesData40(lTmp) = bWaveFileData(80 + lTmp)
                 Next
 
-                Return Tmp24bits
+                Return bSamplesData40
         End Select
 
     End Function
