@@ -47,7 +47,7 @@ Public Class frmMain
     ''' <summary>
     ''' The floor input of a row of lstShakhes.
     ''' </summary>
-    Public Function F(ByVal iIndex As Integer) As Integer
+    Public Function GetFloorInput(ByVal iIndex As Integer) As Integer
         Return iIndex
     End Function
 
@@ -148,12 +148,12 @@ Public Class frmMain
     ''' </summary>
     Private Sub lstShakhes_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstShakhes.SelectedIndexChanged
         If Not bChange Or lstShakhes.SelectedIndex < 0 Then Exit Sub
-        Dim bytUnits As Byte = bytCurrentBinData(13 + F(lstShakhes.SelectedIndex) * 2)
+        Dim bytUnits As Byte = bytCurrentBinData(13 + GetFloorInput(lstShakhes.SelectedIndex) * 2)
         sgmFloor1.ShowSegment(bytUnits And 127)
         If bytUnits >= 128 Then
             sgmFloor10.ShowSegment("64")
         Else
-            Select Case bytCurrentBinData(12 + F(lstShakhes.SelectedIndex) * 2)
+            Select Case bytCurrentBinData(12 + GetFloorInput(lstShakhes.SelectedIndex) * 2)
                 Case 1
                     sgmFloor10.ShowSegment("6")
                 Case 2

@@ -16,25 +16,26 @@ Public Class frmMessage1
     End Sub
 
     ''' <summary>
-    ''' Each floor has two bytes at 12 + F(index) * 2. For example, F = 3 gives bytes 18 and 19.
+    ''' Each floor has two bytes at 12 + GetFloorInput(index) * 2. For example, floor input 3 gives
+    ''' bytes 18 and 19.
     ''' </summary>
     Private Sub btnYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnYes.Click
         With frmMain
             ' When the sgmFloor10 byte is 64, bit 7 (+128) is set on the sgmFloor1 byte.
             If .sgmFloor10.GetSegmentsByte = 64 Then
-                .bytCurrentBinData((13) + (.F(.lstShakhes.SelectedIndex) * 2)) = .sgmFloor1.GetSegmentsByte + 128
-                .bytCurrentBinData(12 + (.F(.lstShakhes.SelectedIndex) * 2)) = 0
+                .bytCurrentBinData((13) + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = .sgmFloor1.GetSegmentsByte + 128
+                .bytCurrentBinData(12 + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = 0
             Else
-                .bytCurrentBinData((13) + (.F(.lstShakhes.SelectedIndex) * 2)) = .sgmFloor1.GetSegmentsByte
-                .bytCurrentBinData(12 + (.F(.lstShakhes.SelectedIndex) * 2)) = 0
+                .bytCurrentBinData((13) + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = .sgmFloor1.GetSegmentsByte
+                .bytCurrentBinData(12 + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = 0
             End If
             ' The tens byte is first cleared above, so any sgmFloor10 value other than 6 or 91
             ' leaves it 0.
             If .sgmFloor10.GetSegmentsByte = 6 Then
-                .bytCurrentBinData(12 + (.F(.lstShakhes.SelectedIndex) * 2)) = 1
+                .bytCurrentBinData(12 + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = 1
             End If
             If .sgmFloor10.GetSegmentsByte = 91 Then
-                .bytCurrentBinData(12 + (.F(.lstShakhes.SelectedIndex) * 2)) = 2
+                .bytCurrentBinData(12 + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = 2
             End If
         End With
         Me.Close()
