@@ -23,10 +23,10 @@ Public Class frmMessage1
         With frmMain
             ' When the sgmFloor10 byte is 64, bit 7 (+128) is set on the sgmFloor1 byte.
             If .sgmFloor10.GetSegmentsByte = 64 Then
-                .bytCurrentBinData((13) + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = .sgmFloor1.GetSegmentsByte + 128
+                .bytCurrentBinData(13 + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = .sgmFloor1.GetSegmentsByte + 128
                 .bytCurrentBinData(12 + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = 0
             Else
-                .bytCurrentBinData((13) + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = .sgmFloor1.GetSegmentsByte
+                .bytCurrentBinData(13 + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = .sgmFloor1.GetSegmentsByte
                 .bytCurrentBinData(12 + (.GetFloorInput(.lstShakhes.SelectedIndex) * 2)) = 0
             End If
             ' The tens byte is first cleared above, so any sgmFloor10 value other than 6 or 91

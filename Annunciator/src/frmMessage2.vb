@@ -18,8 +18,6 @@ Public Class frmMessage2
     Private Sub btnYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnYes.Click
         With frmMain
             Dim i As Integer
-            Dim StartIndex As Integer
-            Dim EndIndex As Integer
             Dim LeftAddress As Long
             Dim RightAddress As Long
 
@@ -31,8 +29,6 @@ Public Class frmMessage2
             Dim endaddress As Long
             Dim startaddress As Long
             Dim siphonlength As Integer
-            EndIndex = 0
-            StartIndex = 0
             If .tabMain.TabPages(.tabMain.SelectedIndex).Name = "tabVoice" Then
                 'ایندکس شروع صدای مورد نظر را پیدا میکنیم
                 startaddress = GetVoiceAddress(.bytCurrentBinData, .lstSounds.SelectedItems(0).Index)
@@ -61,7 +57,6 @@ Public Class frmMessage2
                 .bytCurrentBinData(499) = iLastIndex
                 .bytCurrentBinData(500) = iLastIndex
 
-                i = 0
                 Dim selectindex As Integer = .lstMusics.SelectedItems(0).Index
                 RightAddress = GetVoiceAddress(.bytCurrentBinData, iMusicIndexOffset + selectindex)
                 LeftAddress = GetVoiceAddress(.bytCurrentBinData, iMusicIndexOffset + selectindex + 1)

@@ -89,8 +89,6 @@ Module mdlWaveFunction
         Dim bSamplesData18() As Byte
         Dim bSamplesData40() As Byte
 
-        iSizeOfVoice = 0
-        lTmp = 0
         IsItAdmissibleWaveFile = True
         '$RIFF00000000WAVEfmt                 data00000000
         lSizeOfWave = bWaveFileData(7) * 256 * 256 * 256 + bWaveFileData(6) * 256 * 256 + bWaveFileData(5) * 256 + bWaveFileData(4)
@@ -191,16 +189,12 @@ Module mdlWaveFunction
     ''' size other than 16, 18 or 40 returns Nothing.
     ''' </summary>
     Public Function GetSampledDataFromWaveFileData(ByVal bWaveFileData() As Byte) As Byte()
-        Dim bValid As Boolean
         Dim iMonoOrStero, iSampleRate, iSizeOfVoice, iBytesPerSample As Integer
         Dim lSizeOfWave, lFmtChunkSize, lTmp As Long
         Dim bSamplesData16() As Byte
         Dim bSamplesData18() As Byte
         Dim bSamplesData40() As Byte
 
-        iSizeOfVoice = 0
-        lTmp = 0
-        bValid = True
         '$RIFF00000000WAVEfmt                 data00000000
         lSizeOfWave = bWaveFileData(7) * 256 * 256 * 256 + bWaveFileData(6) * 256 * 256 + bWaveFileData(5) * 256 + bWaveFileData(4)
         lFmtChunkSize = bWaveFileData(19) * 256 * 256 * 256 + bWaveFileData(18) * 256 * 256 + bWaveFileData(17) * 256 + bWaveFileData(16)
