@@ -41,7 +41,7 @@ Public Class frmReadFlashMemory
     End Sub
     Dim iRecieveOldCoute As Integer = 10000
     Dim lTick As Double = 0
-    Dim iSh As UInt16 = 0
+    Dim iElapsedSeconds As UInt16 = 0
     Dim iSecond As Integer = 0
     Private Sub tmrReadStart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrReadStart.Tick
         iRecieveCoute = frmMain.Serial.BytesToRead
@@ -58,8 +58,8 @@ Public Class frmReadFlashMemory
         RefreshTime()
     End Sub
     Public Sub RefreshTime()
-        iSh = (My.Computer.Clock.TickCount - lTick) / 1000
-        iSecond = Math.Round(iSh, 1)
+        iElapsedSeconds = (My.Computer.Clock.TickCount - lTick) / 1000
+        iSecond = Math.Round(iElapsedSeconds, 1)
         ' 125 seconds shows as 02:05.
         lblTime.Text = Format((iSecond - (iSecond Mod 60)) / 60, "00") & ":" & Format((iSecond Mod 60), "00")
         lblTime.Refresh()

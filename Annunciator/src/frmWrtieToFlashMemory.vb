@@ -5,7 +5,7 @@
 Public Class frmWrtieToFlashMemory
 
     Dim lTick As Double = 0.0
-    Dim iSh As UInt16 = 0
+    Dim iElapsedSeconds As UInt16 = 0
     Dim iSecond As Integer = 0
     Dim bByte As Byte = 0
     Dim iPageIndex As Integer = 0
@@ -84,8 +84,8 @@ Public Class frmWrtieToFlashMemory
 
             Me.Invoke(d, args)
         Else
-            iSh = (My.Computer.Clock.TickCount - lTick) / 1000
-            iSecond = Math.Round(iSh, 1)
+            iElapsedSeconds = (My.Computer.Clock.TickCount - lTick) / 1000
+            iSecond = Math.Round(iElapsedSeconds, 1)
             ' For example, 125 seconds shows as "02:05".
             lblTime.Text = Format(((iSecond - iSecond Mod 60) / 60), "00") & ":" & Format((iSecond Mod 60), "00")
             lblTime.Refresh()
@@ -165,8 +165,8 @@ Public Class frmWrtieToFlashMemory
 
     Public Sub RefreshTime()
 
-        iSh = (My.Computer.Clock.TickCount - lTick) / 1000
-        iSecond = Math.Round(iSh, 1)
+        iElapsedSeconds = (My.Computer.Clock.TickCount - lTick) / 1000
+        iSecond = Math.Round(iElapsedSeconds, 1)
         lblTime.Text = Format(((iSecond - iSecond Mod 60) / 60), "00") & ":" & Format((iSecond Mod 60), "00")
         lblTime.Refresh()
 
