@@ -1,4 +1,3 @@
-Imports System.IO.Ports.SerialPort
 Public Class frmReadFlashMemory
     ''' <summary>
     ''' Restores the main window hidden in Load, including when Load closes this form because the

@@ -15,7 +15,7 @@ Public Class SevenSegment
 
     End Sub
 
-#Region "Constructors"
+#Region "Fields"
 
     ''' <summary>
     ''' Composite image. New Bitmap copies the resource, so SetPixel edits this copy and not the
